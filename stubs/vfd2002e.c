@@ -6,6 +6,7 @@
 #define _GNU_SOURCE
 #include <fcntl.h>
 #include <poll.h>
+#include <signal.h>
 #include <stdio.h>
 #include <stdlib.h>
 #include <sys/stat.h>
@@ -39,8 +40,10 @@ int main(int argc, char **argv)
         perror(argv[1]);
         return 1;
     }
+    signal(SIGINT, SIG_IGN); /* Ctrl-C ends COMMAND, and this removes the link after it */
     pid_t pid = fork();
     if (pid == 0) {
+        signal(SIGINT, SIG_DFL);
         close(master);
         close(display);
         close(out);
