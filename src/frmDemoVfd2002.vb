@@ -5,9 +5,9 @@ Public Class frmDemoVfd2002
     Private Sub frmDemoVfd2002_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Dim FlgFindPort As Boolean = False
         Dim iniPortName As String = My.Settings.iniComPort.Trim().ToUpper()
-        For Each tmp1 As String In My.Computer.Ports.SerialPortNames
-            cmbComPort.Items.Add(tmp1)
-            If iniPortName.Length > 0 AndAlso tmp1 = iniPortName Then
+        For Each portName As String In My.Computer.Ports.SerialPortNames
+            cmbComPort.Items.Add(portName)
+            If iniPortName.Length > 0 AndAlso portName = iniPortName Then
                 FlgFindPort = True
             End If
         Next
